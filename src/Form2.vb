@@ -257,8 +257,8 @@ Public Class Form2
         OpenFileDialog1.InitialDirectory = Application.StartupPath
         OpenFileDialog1.ShowDialog()                             ' 显示对话框
         If Len(OpenFileDialog1.FileName) = 0 Then Exit Sub
-        ' Only the folder of the picked file is used: everything before its last "\".
-        Dim ls As String = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, "\") - 1), news As String, newa As String, ers As String = ""
+        ' Only the folder of the picked file is used: everything before its last path separator.
+        Dim ls As String = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, IO.Path.DirectorySeparatorChar) - 1), news As String, newa As String, ers As String = ""
         newa = ""
         news = ""
         ers = ""
@@ -439,7 +439,7 @@ Public Class Form2
             Next
             jinduBar1.Maximum = cnt
             For t = 0 To cnt
-                newa = Mid(fles(t), InStrRev(fles(t), "\") + 1, Len(fles(t)))
+                newa = Mid(fles(t), InStrRev(fles(t), IO.Path.DirectorySeparatorChar) + 1, Len(fles(t)))
                 If InStr(newa, "P") <> 0 Then
                     For f As Integer = InStr(newa, "P") To Len(newa)
                         If Mid(newa, f, 1) = "P" Then
@@ -478,7 +478,7 @@ Public Class Form2
             Next
             jinduBar1.Maximum = cnt
             For t = 0 To cnt
-                newa = Mid(fles(t), InStrRev(fles(t), "\") + 1, Len(fles(t)))
+                newa = Mid(fles(t), InStrRev(fles(t), IO.Path.DirectorySeparatorChar) + 1, Len(fles(t)))
                 If InStr(newa, "_") <> 0 Then
                     ' Cuts from the last "_" up to the extension, so "a_b_c.jpg" becomes
                     ' "a_b.jpg".
@@ -501,7 +501,7 @@ Public Class Form2
             Next
             jinduBar1.Maximum = cnt
             For t = 0 To cnt
-                newa = Mid(fles(t), InStrRev(fles(t), "\") + 1, Len(fles(t)))
+                newa = Mid(fles(t), InStrRev(fles(t), IO.Path.DirectorySeparatorChar) + 1, Len(fles(t)))
                 If InStr(newa, "_") <> 0 Then
                     ' Cuts from the first "_" up to the extension, so "a_b_c.jpg" becomes "a.jpg".
                     newa = Strings.Left(newa, InStr(newa, "_") - 1) & Strings.Right(newa, Len(newa) - InStrRev(newa, ".") + 1)
@@ -555,7 +555,7 @@ Public Class Form2
             If di1.Checked = False Then
 
                 For t = 0 To cnt
-                    newa = Mid(fles(t), InStrRev(fles(t), "\") + 1, Len(fles(t)))
+                    newa = Mid(fles(t), InStrRev(fles(t), IO.Path.DirectorySeparatorChar) + 1, Len(fles(t)))
                     If InStr(newa, wzq.Text) <> 0 Then
                         ' The folder name is the text before the last separator, so with "_" the
                         ' file "cat_01_a.jpg" goes to "cat_01".
@@ -569,7 +569,7 @@ Public Class Form2
                 Next
             Else
                 For t = 0 To cnt
-                    newa = Mid(fles(t), InStrRev(fles(t), "\") + 1, Len(fles(t)))
+                    newa = Mid(fles(t), InStrRev(fles(t), IO.Path.DirectorySeparatorChar) + 1, Len(fles(t)))
                     If InStr(newa, wzq.Text) <> 0 Then
                         ' The folder name is the text before the first separator, so with "_" the
                         ' file "cat_01_a.jpg" goes to "cat".
@@ -651,18 +651,17 @@ Public Class Form2
         OpenFileDialog1.InitialDirectory = Application.StartupPath
         OpenFileDialog1.ShowDialog()                             ' 显示对话框
         If Len(OpenFileDialog1.FileName) = 0 Then Exit Sub
-        Dim ls As String = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, "\") - 1)
+        Dim ls As String = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, IO.Path.DirectorySeparatorChar) - 1)
         If ls = "" Then Exit Sub
         jinduBar1.Value = 0
         Panel1.Visible = True
         Timer1.Enabled = False
-        Dim fles() As String, t As Long
+        Dim fles() As String, t As Long = -1
         For Each a As String In My.Computer.FileSystem.GetFiles(ls)
             t += 1
-            ' t starts at 0 and is raised before the first store, so fles(0) stays Nothing. Row
-            ' 0's address is set to Nothing and the names fill rows 1 onward.
+            ' t starts at -1 and is raised before each store, so the names fill rows 0 onward.
             ReDim Preserve fles(0 To t)
-            fles(t) = Strings.Right(a, Len(a) - InStrRev(a, "\"))
+            fles(t) = Strings.Right(a, Len(a) - InStrRev(a, IO.Path.DirectorySeparatorChar))
         Next
         For t = 0 To UBound(fles)
             If DataGridView1.Rows.Count - 1 <= t Then

@@ -1,109 +1,92 @@
-Imports System.Reflection
-
 ' Form2's list jobs, through Form1 and Form2 as the program joins them.
 Public Class Form2Tests
-    Private Shared Function Open() As velsazo.Form2
-        Dim f1 = velsazo.My.MyProject.Forms.Form1
-        f1.Show()
-        f1.Button1.PerformClick()
-        Return velsazo.My.MyProject.Forms.Form2
-    End Function
-
-    Private Shared Function Column(ByVal f2 As velsazo.Form2, ByVal c As Integer) As String()
-        Return f2.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(c).Value)).ToArray()
-    End Function
-
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
-    End Sub
-
     <Fact>
     Sub PastesAddressesAndNames()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    Clipboard.SetText("http://h/1.jpg" & vbLf & "http://h/2.jpg")
                    f2.Button1.PerformClick()
                    Clipboard.SetText("one.jpg" & vbLf & "two.jpg")
                    f2.Button2.PerformClick()
-                   Assert.Equal({"http://h/1.jpg", "http://h/2.jpg"}, Column(f2, 0))
-                   Assert.Equal({"one.jpg", "two.jpg"}, Column(f2, 1))
+                   Assert.Equal({"http://h/1.jpg", "http://h/2.jpg"}, Ui.Column(f2, 0))
+                   Assert.Equal({"one.jpg", "two.jpg"}, Ui.Column(f2, 1))
                End Sub)
     End Sub
 
     <Fact>
     Sub PasteOverwritesRowsAndKeepsTheRest()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    Clipboard.SetText("a" & vbLf & "b" & vbLf & "c")
                    f2.Button1.PerformClick()
                    Clipboard.SetText("x")
                    f2.Button1.PerformClick()
-                   Assert.Equal({"x", "b", "c"}, Column(f2, 0))
+                   Assert.Equal({"x", "b", "c"}, Ui.Column(f2, 0))
                End Sub)
     End Sub
 
     <Fact>
     Sub SplitsAtTheLastMarkAfterClearing()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    Clipboard.SetText("old" & vbLf & "old" & vbLf & "old")
                    f2.Button2.PerformClick()
                    Clipboard.SetText("http://h/1.jpg(*)one.jpg" & vbLf & "http://h/a(*)b(*)c.png")
                    f2.Button7.PerformClick()
-                   Assert.Equal({"http://h/1.jpg", "http://h/a(*)b"}, Column(f2, 0))
-                   Assert.Equal({"one.jpg", "c.png"}, Column(f2, 1))
+                   Assert.Equal({"http://h/1.jpg", "http://h/a(*)b"}, Ui.Column(f2, 0))
+                   Assert.Equal({"one.jpg", "c.png"}, Ui.Column(f2, 1))
                End Sub)
     End Sub
 
     <Fact>
     Sub NumbersNamesFromTemplate()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    f2.TextBox1.Text = "img(*).jpg"
                    f2.TextBox2.Text = "5"
                    f2.TextBox3.Text = "15"
                    f2.TextBox4.Text = "3"
                    f2.Button5.PerformClick()
-                   Assert.Equal(Enumerable.Range(5, 11).Select(Function(n) "img" & n.ToString("000") & ".jpg").ToArray(), Column(f2, 1))
+                   Assert.Equal(Enumerable.Range(5, 11).Select(Function(n) "img" & n.ToString("000") & ".jpg").ToArray(), Ui.Column(f2, 1))
                    Dim said As String = Nothing
                    Ui.Answer(Sub(d)
                                  said = d.Text
-                                 Ui.Press(d, "OK", "确定")
+                                 Ui.PressOK(d)
                              End Sub)
                    f2.TextBox2.Text = "9"
                    f2.TextBox3.Text = "3"
                    f2.Button6.PerformClick()
                    f2.Button5.PerformClick()
                    Assert.Equal("提示", said)
-                   Assert.Empty(Column(f2, 1))
+                   Assert.Empty(Ui.Column(f2, 1))
                End Sub)
     End Sub
 
     <Fact>
     Sub TemplateWithoutMarkAndEqualBounds()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    f2.TextBox1.Text = "same.jpg"
                    f2.TextBox2.Text = "1"
                    f2.TextBox3.Text = "3"
                    f2.Button5.PerformClick()
-                   Assert.Equal({"same.jpg", "same.jpg", "same.jpg"}, Column(f2, 1))
+                   Assert.Equal({"same.jpg", "same.jpg", "same.jpg"}, Ui.Column(f2, 1))
                    f2.Button6.PerformClick()
                    f2.TextBox1.Text = "a(*)b(*)"
                    f2.TextBox3.Text = "1"
                    f2.TextBox4.Text = "2"
                    f2.Button5.PerformClick()
-                   Assert.Equal({"a(*)b01"}, Column(f2, 1))
+                   Assert.Equal({"a(*)b01"}, Ui.Column(f2, 1))
                End Sub)
     End Sub
 
     <Fact>
     Sub InsertsMarkAtCaret()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    f2.TextBox1.Text = "abc"
                    f2.TextBox1.SelectionStart = 2
-                   Raise(f2.Label5, "OnClick", EventArgs.Empty)
+                   Ui.Raise(f2.Label5, "OnClick", EventArgs.Empty)
                    Assert.Equal("ab(*)c", f2.TextBox1.Text)
                    Assert.Equal(5, f2.TextBox1.SelectionStart)
                End Sub)
@@ -112,13 +95,13 @@ Public Class Form2Tests
     <Fact>
     Sub KeyFilters()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    Dim enter As New KeyPressEventArgs(Chr(13))
-                   Raise(f2.TextBox1, "OnKeyPress", enter)
+                   Ui.Raise(f2.TextBox1, "OnKeyPress", enter)
                    Assert.True(enter.Handled)
                    Dim letter As New KeyPressEventArgs("x"c), digit As New KeyPressEventArgs("7"c)
-                   Raise(f2.TextBox2, "OnKeyPress", letter)
-                   Raise(f2.TextBox2, "OnKeyPress", digit)
+                   Ui.Raise(f2.TextBox2, "OnKeyPress", letter)
+                   Ui.Raise(f2.TextBox2, "OnKeyPress", digit)
                    Assert.True(letter.Handled)
                    Assert.False(digit.Handled)
                End Sub)
@@ -127,21 +110,21 @@ Public Class Form2Tests
     <Fact>
     Sub CopiesNamesAndClears()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    Clipboard.SetText("one.jpg" & vbLf & "two.jpg")
                    f2.Button2.PerformClick()
                    Clipboard.Clear()
                    f2.Button4.PerformClick()
                    Assert.Equal("one.jpg" & vbCrLf & "two.jpg", Clipboard.GetText())
                    f2.Button6.PerformClick()
-                   Assert.Empty(Column(f2, 0))
+                   Assert.Empty(Ui.Column(f2, 0))
                End Sub)
     End Sub
 
     <Fact>
     Sub ComposesListIntoForm1()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    Clipboard.SetText("http://h/1.jpg" & vbLf & "http://h/2.jpg")
                    f2.Button1.PerformClick()
                    Clipboard.SetText("one.jpg")
@@ -154,7 +137,7 @@ Public Class Form2Tests
     <Fact>
     Sub ComposeDropsCarriageReturnsAndRowsWithoutAddress()
         Ui.Run(Sub()
-                   Dim f2 = Open()
+                   Dim f2 = Ui.OpenForm2()
                    Clipboard.SetText("http://h/1.jpg" & vbLf & vbLf & "http://h/3.jpg")
                    f2.Button1.PerformClick()
                    Clipboard.SetText("one.jpg" & vbCrLf & "two.jpg" & vbCrLf & "three.jpg")

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Threading
 
 ' Drives the program's own forms: each test runs on a thread of its own, so the default
@@ -15,29 +16,47 @@ Module Ui
                                         f.Dispose()
                                     Next
                                 End Try
-                            End Sub)
+                            End Sub) With {.IsBackground = True}
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        t.Join()
+        If Not t.Join(120000) Then Throw New TimeoutException("the form did not finish")
         If err IsNot Nothing Then Throw New Exception(err.ToString())
     End Sub
 
-    ' Answers the next window that opens (a MsgBox or a file dialog) as a user would.
-    Function Answer(ByVal answerIt As Action(Of Form)) As Windows.Forms.Timer
+    ' Opens Form2 from Form1's button, as the program joins them.
+    Function OpenForm2() As velsazo.Form2
+        Dim f1 = velsazo.My.MyProject.Forms.Form1
+        f1.Show()
+        f1.Button1.PerformClick()
+        Return velsazo.My.MyProject.Forms.Form2
+    End Function
+
+    Function Column(ByVal f2 As velsazo.Form2, ByVal c As Integer) As String()
+        Return f2.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(c).Value)).ToArray()
+    End Function
+
+    ' Raises a control's event as the user's click or key would (Label has no PerformClick).
+    Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
+
+    ' Answers the windows that open next (MsgBox, file dialog), one answer each, in order.
+    Sub Answer(ByVal ParamArray answers() As Action(Of Form))
         Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim pending As New Queue(Of Action(Of Form))(answers)
         Dim tm As New Windows.Forms.Timer With {.Interval = 200}
         AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                     If Not seen.Contains(f) AndAlso f.Visible Then
-                                        tm.Stop()
-                                        answerIt(f)
+                                        seen.Add(f)
+                                        If pending.Count = 1 Then tm.Stop()
+                                        pending.Dequeue()(f)
                                         Exit For
                                     End If
                                 Next
                             End Sub
         tm.Start()
-        Return tm
-    End Function
+    End Sub
 
     Function Controls(Of T As Control)(ByVal parent As Control) As List(Of T)
         Dim found As New List(Of T)
@@ -52,4 +71,30 @@ Module Ui
     Sub Press(ByVal dialog As Form, ByVal ParamArray words() As String)
         Controls(Of Button)(dialog).First(Function(b) words.Any(Function(w) b.Text.Contains(w))).PerformClick()
     End Sub
+
+    Sub PressOK(ByVal dialog As Form)
+        Press(dialog, "OK", "确定")
+    End Sub
+
+    ' Types a path into the open dialog's file name box and presses Open.
+    Function Pick(ByVal path As String) As Action(Of Form)
+        Return Sub(d)
+                   Controls(Of ComboBox)(d).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   Press(d, "Open")
+               End Sub
+    End Function
+
+    ' A new folder holding the named files, each with its name as its content.
+    Function Folder(ByVal ParamArray names() As String) As String
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "velsazo-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        For Each n In names
+            IO.File.WriteAllText(IO.Path.Combine(dir, n), n)
+        Next
+        Return dir
+    End Function
+
+    Function Listing(ByVal dir As String) As String()
+        Return IO.Directory.GetFiles(dir, "*", IO.SearchOption.AllDirectories).Select(Function(p) p.Substring(dir.Length + 1)).OrderBy(Function(p) p, StringComparer.Ordinal).ToArray()
+    End Function
 End Module

@@ -463,7 +463,9 @@ Public Class Form2
                                 End If
                             End If
                         End If
-                        ' f is set one before the next "P", so the loop's own step lands on it.
+                        ' f is set one before the next "P", so the loop's own step lands on it;
+                        ' with no further "P" the loop ends.
+                        If InStr(f + 1, newa, "P") = 0 Then Exit For
                         f = InStr(f + 1, newa, "P") - 1
                     Next
                 End If

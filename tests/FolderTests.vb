@@ -53,6 +53,11 @@ Public Class FolderTests
     End Function
 
     <Fact>
+    Sub RemovesAfterPNumbers()
+        Assert.Equal({"P1-001.jpg", "Photo.jpg", "plain.txt", "xP12-345.png"}, Sorted(Function(f) f.RB1, False, "P1-001abc.jpg", "xP12-345zz.png", "Photo.jpg", "plain.txt"))
+    End Sub
+
+    <Fact>
     Sub RemovesFromTheLastUnderscore()
         Assert.Equal({"a_b.jpg"}, Sorted(Function(f) f.RB2, False, "a_b_c.jpg"))
     End Sub

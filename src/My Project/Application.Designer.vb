@@ -1,6 +1,6 @@
 Namespace My
 
-    '注意: 此文件由应用程序属性自动生成。主窗体为 Form1（下载列表）。
+    '主窗体为 Form1（下载列表）；Sub Main 由编译器的 WindowsForms My 模板提供。
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _

@@ -1,19 +1,12 @@
 ' Form2's folder jobs (Button8 命名文件 and its modes, wenjianL 列出), the folder picked in
 ' OpenFileDialog1 as a user would.
 Public Class FolderTests
-    Private Shared Sub Fill(ByVal f2 As velsazo.Form2, ByVal addresses As String, ByVal names As String)
-        Clipboard.SetText(addresses)
-        f2.Button1.PerformClick()
-        Clipboard.SetText(names)
-        f2.Button2.PerformClick()
-    End Sub
-
     <Fact>
     Sub RenamesByAddressAndReportsUnfound()
         Dim dir = Ui.Folder("1.jpg", "2.png", "3.jpg")
         Ui.Run(Sub()
                    Dim f2 = Ui.OpenForm2()
-                   Fill(f2, "http://h/1.jpg" & vbLf & "http://h/2.png" & vbLf & "http://h/3.jpg" & vbLf & "http://h/9.jpg", "one.jpg" & vbLf & "two.*" & vbLf & "one.jpg" & vbLf & "nine.jpg")
+                   Ui.Fill(f2, "http://h/1.jpg" & vbLf & "http://h/2.png" & vbLf & "http://h/3.jpg" & vbLf & "http://h/9.jpg", "one.jpg" & vbLf & "two.*" & vbLf & "one.jpg" & vbLf & "nine.jpg")
                    Ui.Answer(Ui.Pick(IO.Path.Combine(dir, "1.jpg")), AddressOf Ui.PressOK)
                    f2.Button8.PerformClick()
                    Assert.Equal({"one.jpg", "one_2.jpg", "two.png"}, Ui.Listing(dir))
@@ -31,7 +24,7 @@ Public Class FolderTests
             server.Files("x.bin") = New Byte(1233) {}
             Ui.Run(Sub()
                        Dim f2 = Ui.OpenForm2()
-                       Fill(f2, server.Url & "x.bin", "got.dat")
+                       Ui.Fill(f2, server.Url & "x.bin", "got.dat")
                        f2.wensizeC.Checked = True
                        Ui.Answer(Ui.Pick(IO.Path.Combine(dir, "other.txt")))
                        f2.Button8.PerformClick()

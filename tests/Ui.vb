@@ -31,6 +31,14 @@ Module Ui
         Return velsazo.My.MyProject.Forms.Form2
     End Function
 
+    ' Pastes the addresses (Button1) and then the names (Button2) from the clipboard.
+    Sub Fill(ByVal f2 As velsazo.Form2, ByVal addresses As String, ByVal names As String)
+        Clipboard.SetText(addresses)
+        f2.Button1.PerformClick()
+        Clipboard.SetText(names)
+        f2.Button2.PerformClick()
+    End Sub
+
     Function Column(ByVal f2 As velsazo.Form2, ByVal c As Integer) As String()
         Return f2.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(c).Value)).ToArray()
     End Function

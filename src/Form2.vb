@@ -399,13 +399,14 @@ Public Class Form2
                                 ' request to its address on the UI thread.
                                 Dim webClient1 As System.Net.HttpWebResponse = Nothing
                                 Dim webClient2 As System.Net.HttpWebRequest
-                                Dim idl As String, mst As Boolean
+                                Dim idl As String = "", mst As Boolean
                                 webClient2 = CType(WebRequest.Create(DataGridView1.Rows(t).Cells(0).Value), HttpWebRequest)
                                 webClient1 = CType(webClient2.GetResponse, HttpWebResponse)
-                                webClient1.Close()
                                 idl = webClient1.ContentLength
+                                webClient1.Close()
                                 mst = False
-                                For tt As Integer = 0 To UBound(fles)
+                                ' A failed request leaves idl empty; slot 0 is never set, so the sizes are read from 1.
+                                For tt As Integer = 1 To UBound(fles)
                                     ' Sizes are compared as strings. ContentLength is -1 when the
                                     ' server sends no length, which matches no file size. The
                                     ' first file with the same byte count is renamed, whatever its

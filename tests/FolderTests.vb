@@ -24,10 +24,11 @@ Public Class FolderTests
             server.Files("x.bin") = New Byte(1233) {}
             Ui.Run(Sub()
                        Dim f2 = Ui.OpenForm2()
-                       Ui.Fill(f2, server.Url & "x.bin", "got.dat")
+                       Ui.Fill(f2, server.Url & "gone.bin" & vbLf & server.Url & "x.bin" & vbLf & server.Url & "gone.bin", "a.dat" & vbLf & "got.dat" & vbLf & "b.dat")
                        f2.wensizeC.Checked = True
-                       Ui.Answer(Ui.Pick(IO.Path.Combine(dir, "other.txt")))
+                       Ui.Answer(Ui.Pick(IO.Path.Combine(dir, "other.txt")), AddressOf Ui.PressOK)
                        f2.Button8.PerformClick()
+                       Assert.Equal(server.Url & "gone.bin(*)a.dat" & vbCrLf & server.Url & "gone.bin(*)b.dat" & vbCrLf, Clipboard.GetText())
                    End Sub)
         End Using
         Assert.Equal({"got.dat", "other.txt"}, Ui.Listing(dir))

@@ -75,9 +75,14 @@ Module Module1
                     System.Threading.Thread.Sleep(300)
                     System.Windows.Forms.Application.DoEvents()
                 Next
+                ' A request still pending after the polls is a timeout, checked first because its status
+                ' cannot be read yet.
                 ' A 416 means the start offset is past the end of the file, which happens when the
                 ' size is an exact multiple of the step. It is counted as a finished download.
-                If .Status = 416 Then
+                If Not (.ReadyState = 4) Then
+                    resultStr = "下载文件超时"
+                    Exit Do
+                ElseIf .Status = 416 Then
                     '已下载完成，错误代码是416
                     flag = True
                     Exit Do
@@ -86,9 +91,6 @@ Module Module1
                     Exit Do
                 ElseIf .Status = 404 Then
                     resultStr = "文件无法找到"
-                    Exit Do
-                ElseIf Not (.ReadyState = 4) Then
-                    resultStr = "下载文件超时"
                     Exit Do
                 ' After the specific codes and the timeout, any status above 299 is reported with
                 ' its text. Below that, only 206 is accepted as a chunk, since a plain 200 would
@@ -198,7 +200,10 @@ zxf001:
                     System.Threading.Thread.Sleep(300)
                     System.Windows.Forms.Application.DoEvents()
                 Next
-                If .Status = 416 Then
+                If Not (.ReadyState = 4) Then
+                    resultStr = "下载文件超时"
+                    Exit Do
+                ElseIf .Status = 416 Then
                     '已下载完成，错误代码是416
                     flag = True
                     Exit Do
@@ -207,9 +212,6 @@ zxf001:
                     Exit Do
                 ElseIf .Status = 404 Then
                     resultStr = "文件无法找到"
-                    Exit Do
-                ElseIf Not (.ReadyState = 4) Then
-                    resultStr = "下载文件超时"
                     Exit Do
                 ElseIf .Status > 299 Then
                     resultStr = "未知错误：" & .StatusText & "(" & .Status & ")"
@@ -302,7 +304,10 @@ zxf001:
                     System.Threading.Thread.Sleep(300)
                     System.Windows.Forms.Application.DoEvents()
                 Next
-                If .Status = 416 Then
+                If Not (.ReadyState = 4) Then
+                    resultStr = "下载文件超时"
+                    Exit Do
+                ElseIf .Status = 416 Then
                     '已下载完成，错误代码是416
                     flag = True
                     Exit Do
@@ -311,9 +316,6 @@ zxf001:
                     Exit Do
                 ElseIf .Status = 404 Then
                     resultStr = "文件无法找到"
-                    Exit Do
-                ElseIf Not (.ReadyState = 4) Then
-                    resultStr = "下载文件超时"
                     Exit Do
                 ElseIf .Status > 299 Then
                     resultStr = "未知错误：" & .StatusText & "(" & .Status & ")"

@@ -218,8 +218,8 @@ Public Class Form2
             End If
             Application.DoEvents()
         Next
-        ' The finished list replaces the text of form1.RTBox1.
-        form1.RTBox1.Text = ss
+        ' The finished list replaces the text of Form1.RTBox1.
+        Form1.RTBox1.Text = ss
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
@@ -323,21 +323,21 @@ Public Class Form2
                     If jinduBar1.Value < jinduBar1.Maximum Then jinduBar1.Value += 1
                 Next
             Else
-                ' fles holds file sizes as strings and hrs the matching paths. Both are filled
-                ' from index 1, so index 0 is never set. This snapshot is taken once, before any
-                ' rename in the loop below.
-                Dim fles(0) As String, t As Long
+                ' sizes holds the file sizes as strings and paths the matching files. Both are
+                ' filled from index 1, so index 0 is never set. This snapshot is taken once, before
+                ' any rename in the loop below.
+                Dim sizes(0) As String, t As Long
                 Dim wd As IO.FileInfo
                 Dim az As String
-                Dim hrs() As String
+                Dim paths() As String
                 t = 0
                 ' GetFiles here lists only files directly in the folder, not those in subfolders.
                 For Each a As String In My.Computer.FileSystem.GetFiles(ls)
                     t += 1
-                    ReDim Preserve fles(0 To t), hrs(0 To t)
-                    hrs(t) = a
-                    wd = New IO.FileInfo(hrs(t))
-                    fles(t) = wd.Length
+                    ReDim Preserve sizes(0 To t), paths(0 To t)
+                    paths(t) = a
+                    wd = New IO.FileInfo(paths(t))
+                    sizes(t) = wd.Length
                 Next
                 For t = 0 To DataGridView1.Rows.Count - 1
                     If DataGridView1.Rows(t).Cells(0).Value <> "" And DataGridView1.Rows(t).Cells(1).Value <> "" Then
@@ -397,28 +397,28 @@ Public Class Form2
                             Else
                                 ' Each row whose file is not found by name costs one blocking
                                 ' request to its address on the UI thread.
-                                Dim webClient1 As System.Net.HttpWebResponse = Nothing
-                                Dim webClient2 As System.Net.HttpWebRequest
+                                Dim webResponse1 As System.Net.HttpWebResponse = Nothing
+                                Dim webRequest1 As System.Net.HttpWebRequest
                                 Dim idl As String = "", mst As Boolean
-                                webClient2 = CType(WebRequest.Create(DataGridView1.Rows(t).Cells(0).Value), HttpWebRequest)
-                                webClient1 = CType(webClient2.GetResponse, HttpWebResponse)
-                                idl = webClient1.ContentLength
-                                webClient1.Close()
+                                webRequest1 = CType(WebRequest.Create(DataGridView1.Rows(t).Cells(0).Value), HttpWebRequest)
+                                webResponse1 = CType(webRequest1.GetResponse, HttpWebResponse)
+                                idl = webResponse1.ContentLength
+                                webResponse1.Close()
                                 mst = False
                                 ' A failed request leaves idl empty; slot 0 is never set, so the sizes are read from 1.
-                                For tt As Integer = 1 To UBound(fles)
+                                For tt As Integer = 1 To UBound(sizes)
                                     ' Sizes are compared as strings. ContentLength is -1 when the
                                     ' server sends no length, which matches no file size. The
                                     ' first file with the same byte count is renamed, whatever its
                                     ' extension.
-                                    If fles(tt) = idl Then
+                                    If sizes(tt) = idl Then
                                         If Dir(ls & "\" & news, FileAttribute.Directory) = "" Then
-                                            Rename(hrs(tt), ls & "\" & news)
+                                            Rename(paths(tt), ls & "\" & news)
                                             mst = True
                                             Exit For
                                         Else
                                             news = Strings.Left(news, InStrRev(news, ".") - 1) & "_" & t & Strings.Right(news, Len(news) - InStrRev(news, ".") + 1)
-                                            Rename(hrs(tt), ls & "\" & news)
+                                            Rename(paths(tt), ls & "\" & news)
                                             mst = True
                                             Exit For
                                         End If

@@ -91,8 +91,7 @@ Public Class Form2
         End If
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim a() As String, ss As String = ""
-        Dim yq As Integer
+        Dim a() As String
         Dim f As Integer
         DataGridView1.ClearSelection()
         If Clipboard.GetText <> "" Then
@@ -180,8 +179,7 @@ Public Class Form2
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim a() As String, ss As String = ""
-        Dim yq As Integer
+        Dim a() As String
         Dim f As Integer
         DataGridView1.ClearSelection()
         If Clipboard.GetText <> "" Then
@@ -224,7 +222,7 @@ Public Class Form2
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         On Error Resume Next
-        Dim a() As String, ss As String = "", f As Integer, yq As Integer
+        Dim a() As String, f As Integer
         ' Unlike Button1 and Button2, this clears the grid before filling it.
         DataGridView1.Rows.Clear()
         DataGridView1.ClearSelection()
@@ -328,7 +326,6 @@ Public Class Form2
                 ' any rename in the loop below.
                 Dim sizes(0) As String, t As Long
                 Dim wd As IO.FileInfo
-                Dim az As String
                 Dim paths() As String
                 t = 0
                 ' GetFiles here lists only files directly in the folder, not those in subfolders.
@@ -521,7 +518,7 @@ Public Class Form2
         If Len(ers) <> 0 Then
             ' OK replaces the grid with the unfound rows and copies them. Cancel only copies.
             If MsgBox("有未找到的文件 按确定覆盖表格显示并复制到剪贴板 按取消则只复制到剪贴板", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "提示 ") = vbOK Then
-                Dim kd As String = "", qq1() As String, fj As Integer
+                Dim qq1() As String, fj As Integer
                 DataGridView1.Rows.Clear()
                 DataGridView1.ClearSelection()
                 ' ers is split on LF, so each name cell keeps its trailing CR. Button3 and Button8

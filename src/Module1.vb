@@ -26,7 +26,6 @@ Module Module1
         Dim flag As Boolean
         Dim resultStr As String
         Dim down_Size As Object     '已经下载的大小
-        Dim f_Size As Object        '文件的大小
         Dim tempInf As String
         Dim tempFsize As String
         Dim t_downSize As Object
@@ -56,7 +55,6 @@ Module Module1
         Stream.Open()
         Stream.loadfromfile(Filename)
         down_Size = 0
-        f_Size = 0
         Do While True '断点续传方式下载文件
             With xmlhttp
                 .Open("GET", sUrl, True)
@@ -161,7 +159,6 @@ zxf001:
         Dim flag As Boolean
         Dim resultStr As String
         Dim down_Size As Object     '已经下载的大小
-        Dim f_Size As Object        '文件的大小
         Dim tempInf As String
         Dim tempFsize As String
         Dim t_downSize As Object
@@ -187,7 +184,6 @@ zxf001:
         Stream.Open()
         Stream.loadfromfile(Filename)
         down_Size = 0
-        f_Size = 0
         Do While True '断点续传方式下载文件
             With xmlhttp
                 .Open("GET", sUrl, True)
@@ -265,7 +261,6 @@ zxf001:
         Dim flag As Boolean
         Dim resultStr As String
         Dim down_Size As Object     '已经下载的大小
-        Dim f_Size As Object        '文件的大小
         Dim tempInf As String
         Dim tempFsize As String
         Dim t_downSize As Object
@@ -291,7 +286,6 @@ zxf001:
         Stream.Open()
         Stream.loadfromfile(Filename)
         down_Size = 0
-        f_Size = 0
         Do While True '断点续传方式下载文件
             With xmlhttp
                 .Open("GET", sUrl, True)
